@@ -162,6 +162,8 @@ Public Class ctlTextFilter
             If (objRules.Rules(iRule).RuleGeometry = 21 And objRules.Rules(iRule).Enabled = True) Then
                 Select Case objRules.Rules(iRule).RuleType
                     Case enmRuleType.tGreaterThanRule
+                        ' The handlers edit these rule objects, so they must be the stored rules.
+                        BigRule = objRules.Rules(iRule)
                         chkIncludeLarge.Checked = True
                         txtMaxTextSize.Enabled = True
                         lblUnits2.Enabled = True
@@ -173,6 +175,7 @@ Public Class ctlTextFilter
                         tbMax.Value = CInt(CDbl(objRules.Rules(iRule).RuleArgument) / ConvFactor) * 100
                         txtMaxTextSize.Text = CStr(CDbl(objRules.Rules(iRule).RuleArgument) / ConvFactor)
                     Case enmRuleType.tSmallerThanRule
+                        SmallRule = objRules.Rules(iRule)
                         chkIncludeSmall.Checked = True
                         txtMinTextSize.Enabled = True
                         lblUnits1.Enabled = True
@@ -182,6 +185,7 @@ Public Class ctlTextFilter
                         tbMin.Value = CInt(CDbl(objRules.Rules(iRule).RuleArgument) / ConvFactor) * 100
                         txtMinTextSize.Text = CStr(CDbl(objRules.Rules(iRule).RuleArgument) / ConvFactor)
                     Case enmRuleType.tStringExclude
+                        ExcludeRule = objRules.Rules(iRule)
                         ' The exclude rule belongs to chkIncludeText and txtFilterOut, and the
                         ' include rule to chkExcludeText and txtFilterIn. Keep this pairing in
                         ' step with the two text CheckedChanged handlers.
@@ -189,6 +193,7 @@ Public Class ctlTextFilter
                         txtFilterOut.Enabled = True
                         txtFilterOut.Text = objRules.Rules(iRule).RuleArgument
                     Case enmRuleType.tStringInclude
+                        IncludeRule = objRules.Rules(iRule)
                         chkExcludeText.Checked = True
                         txtFilterIn.Enabled = True
                         txtFilterIn.Text = objRules.Rules(iRule).RuleArgument

@@ -172,6 +172,8 @@ Public Class ctlTraceFilter
                 (objRules.Rules(i).Enabled) Then
                 Select Case objRules.Rules(i).RuleType
                     Case clsRule.enmRuleType.iMaximum
+                        ' The handlers edit BigRule, so it must be the stored rule.
+                        BigRule = objRules.Rules(i)
                         chkIncludeLarge.Checked = True
                         txtMaxTraceSize.Enabled = True
                         lblUnits2.Enabled = True
@@ -184,6 +186,7 @@ Public Class ctlTraceFilter
                         ' value.
                         txtMaxTraceSize.Text = ArgVal
                     Case clsRule.enmRuleType.iMinimum
+                        SmallRule = objRules.Rules(i)
                         chkIncludeSmall.Checked = True
                         txtMinTraceSize.Enabled = True
                         lblUnits1.Enabled = True
