@@ -42,6 +42,7 @@ Public Class HoleFilterTests
 
     <Fact>
     Public Sub CouponViewCountsOnlyCouponsAndIgnoresPlatedRules()
+        clsOptions.Instance.DisplayUnits = clsOptions.enmDisplayUnits.iMM
         Dim ECAD = HoleBoard(), Rules As New clsRules, Message As String = ""
         Rules.AddExistingRule(New clsRule With {.RuleType = clsRule.enmRuleType.cwIncludeToolHoles, .RuleGeometry = clsBaseComponent.ComponentType.cwVia})
         Dim Coupons = Show(New cwFilterCtl.clsHoleFilter)
