@@ -31,7 +31,7 @@ Public Class clsOptionSet
 
     Private Shared ReadOnly Serializer As New XmlSerializer(GetType(clsOptionSet))
 
-    Public Shared ReadOnly Property FilePath As String
+    Private Shared ReadOnly Property FilePath As String
         Get
             Return Path.Combine(Path.GetDirectoryName(GetType(clsOptionSet).Assembly.Location), "cwOptions.xml")
         End Get
