@@ -55,14 +55,13 @@ Public Class clsBoard
     End Sub
 
     ''' <summary>
-    ''' The number of components whose association the flags select (both True: all, both False:
-    ''' those with none); nPassing is how many of them pass.
+    ''' The number of components whose association the flags select (both True: all); nPassing
+    ''' is how many of them pass.
     ''' </summary>
     Public Function nComponentInstancesOfType(ByVal ECAD As Boolean, ByVal MCAD As Boolean, ByRef nPassing As Integer) As Integer
         Dim Selected = Components.Where(Function(Component) (ECAD And MCAD) OrElse
             (ECAD And Component.Association = clsBaseComponent.enmAssociation.ECAD) OrElse
-            (MCAD And Component.Association = clsBaseComponent.enmAssociation.MCAD) OrElse
-            (Not ECAD And Not MCAD And Component.Association = clsBaseComponent.enmAssociation.NoAssociation)).ToList()
+            (MCAD And Component.Association = clsBaseComponent.enmAssociation.MCAD)).ToList()
         nPassing = CountPassed(Selected)
         Return Selected.Count
     End Function
