@@ -489,6 +489,7 @@ Public Class AdvComponentFilter
             ItemNo = CInt(Me.lvRules.SelectedItems.Item(0).Tag) + 1
             If ItemNo >= 0 Then
                 Me.objRules.DeleteRule(ItemNo)
+                RecalcBigSmallRuleNos()
                 If Me.objRules.nRules = 0 Then
                     Me.btnDeleteRule.Enabled = False
                 Else

@@ -93,6 +93,39 @@ Public Class ComponentFilterTests
         Assert.Equal(0, List.Items.Count)
         Assert.Equal("All 4 components pass the relevant criteria.", Message)
     End Sub
+
+    <Fact>
+    Public Sub DeletingAnEarlierRuleKeepsTheHeightBoxesOnTheirOwnRules()
+        clsOptions.Instance.DisplayUnits = clsOptions.enmDisplayUnits.iMM
+        clsOptions.Instance.FilterComponentsByRules = False
+        Dim ECAD = NewBoard(), Rules As New clsRules, Message As String = ""
+        For Each Part In {"R1=0.5", "R22=1.2", "C3=2.0", "U4=3.0", "C5=0.8", "U6=2.5"}
+            ECAD.Boards(0).Components.Add(New clsComponent(Part.Split("="c)(0), "X", CDbl(Part.Split("="c)(1)), True, True, Assoc.ECAD))
+        Next
+        Dim Filter = Show(New cwFilterCtl.AdvComponentFilter)
+        AddHandler Filter.SendMessage, Sub(Text, Kind) Message = Text
+        Filter.LoadData(ECAD, Rules)
+        Dim Tabs = Find(Of DevComponents.DotNetBar.TabControl)(Filter, "tabComponents")
+        Tabs.SelectedTabIndex = 1
+        Find(Of CheckBox)(Filter, "chkFilterbyName").Checked = True
+        Find(Of ComboBox)(Filter, "cboFilterType").SelectedIndex = 1
+        Find(Of TextBox)(Filter, "txtCriteria").Text = "U*"
+        Find(Of Button)(Filter, "btnAddRule").PerformClick()
+        Tabs.SelectedTabIndex = 0
+        Find(Of CheckBox)(Filter, "chkIncludeSmall").Checked = True
+        Find(Of TextBox)(Filter, "txtMinCptSize").Text = "1"
+        Find(Of CheckBox)(Filter, "chkIncludeLarge").Checked = True
+        Find(Of TextBox)(Filter, "txtMaxCptSize").Text = "1.8"
+        Tabs.SelectedTabIndex = 1
+        Find(Of ListView)(Filter, "lvRules").Items(0).Selected = True
+        Find(Of Button)(Filter, "btnDeleteRule").PerformClick()
+        Tabs.SelectedTabIndex = 0
+        Find(Of TextBox)(Filter, "txtMinCptSize").Text = "0.7"
+        Assert.Equal("0.7|1.8", Rules.Rules(0).RuleArgument & "|" & Rules.Rules(1).RuleArgument)
+        Assert.Equal("Only 2 of 6 components pass the relevant criteria (4 filtered out).", Message)
+        Find(Of DevComponents.DotNetBar.Controls.Slider)(Filter, "tbMax").Value = 200
+        Assert.Equal("2", Rules.Rules(1).RuleArgument)
+    End Sub
 End Class
 
 Public Class ComponentRuleTests
