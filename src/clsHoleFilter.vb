@@ -346,9 +346,9 @@ Public Class clsHoleFilter
             ' built from it.
             If txtMinHoleSize.Text = "" Then
                 If lPlated Then
-                    txtMinHoleSize.Text = CStr(MinPlatedSize)
+                    txtMinHoleSize.Text = CStr(MinPlatedSize / ConvFactor)
                 Else
-                    txtMinHoleSize.Text = CStr(MinNonPlatedSize)
+                    txtMinHoleSize.Text = CStr(MinNonPlatedSize / ConvFactor)
                 End If
             End If
             aRule.RuleType = clsRule.enmRuleType.cwIncludeIfSmallerThan
@@ -399,9 +399,9 @@ Public Class clsHoleFilter
 
             If txtMaxHoleSize.Text = "" Then
                 If lPlated Then
-                    txtMaxHoleSize.Text = CStr(MinPlatedSize)
+                    txtMaxHoleSize.Text = CStr(MinPlatedSize / ConvFactor)
                 Else
-                    txtMaxHoleSize.Text = CStr(MinNonPlatedSize)
+                    txtMaxHoleSize.Text = CStr(MinNonPlatedSize / ConvFactor)
                 End If
             End If
             aRule.RuleType = clsRule.enmRuleType.cwIncludeIfLargerThan

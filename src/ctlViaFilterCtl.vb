@@ -251,7 +251,7 @@ Public Class ctlViaFilterCtl
                 Me.tbMax.Enabled = False
             End If
 
-            If Me.txtMaxViaSize.Text = "" Then Me.txtMaxViaSize.Text = MinViaSize
+            If Me.txtMaxViaSize.Text = "" Then Me.txtMaxViaSize.Text = MinViaSize / ConvFactor
             'create tmp rule to search for bigger rule
             tmp.RuleType = clsRule.enmRuleType.ViaGreater
             tmp.RuleGeometry = clsBaseComponent.ComponentType.Via
@@ -288,7 +288,7 @@ Public Class ctlViaFilterCtl
                 Me.tbMin.Enabled = False
             End If
 
-            If Me.txtMinViaSize.Text = "" Then Me.txtMinViaSize.Text = MinViaSize
+            If Me.txtMinViaSize.Text = "" Then Me.txtMinViaSize.Text = MinViaSize / ConvFactor
             'create tmp rule to search for small rule
             tmp.RuleType = clsRule.enmRuleType.ViaLess
             tmp.RuleGeometry = clsBaseComponent.ComponentType.Via

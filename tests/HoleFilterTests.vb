@@ -41,6 +41,22 @@ Public Class HoleFilterTests
     End Sub
 
     <Fact>
+    Public Sub AnEmptiedBoxIsRefilledInTheDisplayUnits()
+        clsOptions.Instance.DisplayUnits = clsOptions.enmDisplayUnits.iMil
+        Dim ECAD = HoleBoard(), Rules As New clsRules
+        Dim Filter = Show(New cwFilterCtl.clsHoleFilter)
+        Filter.LoadData(ECAD, Rules, True)
+        Dim Larger = Find(Of CheckBox)(Filter, "chkIncludeLarge"), Box = Find(Of TextBox)(Filter, "txtMaxHoleSize")
+        Larger.Checked = True
+        Box.Text = ""
+        Larger.Checked = False
+        Assert.Equal(0.3 / 0.0254, CDbl(Box.Text), 6)
+        Larger.Checked = True
+        Assert.Equal(0.3, CDbl(Rules.Rules(0).RuleArgument), 6)
+        clsOptions.Instance.DisplayUnits = clsOptions.enmDisplayUnits.iMM
+    End Sub
+
+    <Fact>
     Public Sub CouponViewCountsOnlyCouponsAndIgnoresPlatedRules()
         clsOptions.Instance.DisplayUnits = clsOptions.enmDisplayUnits.iMM
         Dim ECAD = HoleBoard(), Rules As New clsRules, Message As String = ""
