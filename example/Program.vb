@@ -13,7 +13,6 @@ Module Program
     <STAThread>
     Sub Main()
         Application.EnableVisualStyles()
-        Dim Rules As New clsRules
         Dim Pages As New TabControl With {.Dock = DockStyle.Fill, .Multiline = True}
         Dim Window As New Form With {.Text = "cwFilterCtl example", .Width = 320, .Height = 660}
         Window.Controls.Add(Pages)
@@ -40,15 +39,15 @@ Module Program
             Pages.TabPages.Add(New TabPage(Page.Item1))
             Pages.TabPages(Pages.TabPages.Count - 1).Controls.Add(Page.Item2)
         Next
-        Components.LoadData(ECAD, Rules)
-        Holes.LoadData(ECAD, Rules, True)
-        Coupons.LoadData(ECAD, Rules, False)
-        Vias.LoadData(ECAD, Rules)
-        Traces.LoadData(ECAD, Rules)
-        Pads.LoadData(ECAD, Rules)
-        Notes.LoadData(ECAD, Rules)
-        FilledAreas.LoadData(ECAD, Rules)
-        Outlines.LoadData(ECAD, Rules)
+        Components.LoadData(ECAD, New clsRules)
+        Holes.LoadData(ECAD, New clsRules, True)
+        Coupons.LoadData(ECAD, New clsRules, False)
+        Vias.LoadData(ECAD, New clsRules)
+        Traces.LoadData(ECAD, New clsRules)
+        Pads.LoadData(ECAD, New clsRules)
+        Notes.LoadData(ECAD, New clsRules)
+        FilledAreas.LoadData(ECAD, New clsRules)
+        Outlines.LoadData(ECAD, New clsRules)
         Application.Run(Window)
     End Sub
 
