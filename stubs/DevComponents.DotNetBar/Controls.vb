@@ -3,8 +3,8 @@
 
 Namespace Controls
     ''' <summary>
-    ''' A slider without tick marks (ranges reach tens of thousands of steps). A Value outside the
-    ''' range is held at its nearer end.
+    ''' A slider without tick marks (ranges reach tens of thousands of steps). As on any Windows Forms
+    ''' slider, a Value outside the range is refused with an ArgumentOutOfRangeException.
     ''' </summary>
     Public Class Slider
         Inherits TrackBar
@@ -18,15 +18,6 @@ Namespace Controls
             TickStyle = TickStyle.None
             AutoSize = False
         End Sub
-
-        Public Shadows Property Value As Integer
-            Get
-                Return MyBase.Value
-            End Get
-            Set(ByVal value As Integer)
-                MyBase.Value = Math.Max(Minimum, Math.Min(Maximum, value))
-            End Set
-        End Property
     End Class
 
     Public Class ListViewEx
