@@ -68,6 +68,8 @@ Public Class ctlFilledAreaFilter
                 End If
             End With
         Next
+        ' As when the box is ticked by hand, excluding every filled area disables the layer list.
+        gpLayerFilter.Enabled = Not chkFilterFilledAreas.Checked
         AllowRecalc = True
     End Sub
     Private Function Recalculate() As Boolean
@@ -116,7 +118,7 @@ Public Class ctlFilledAreaFilter
         Recalculate()
     End Sub
 
-    Private Sub CheckedListLayers_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckedListLayers.SelectedIndexChanged
+    Private Sub CheckedListLayers_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckedListLayers.SelectedIndexChanged, CheckedListLayers.ItemCheck
         Dim objRule As New cwUDTDEF.clsRule
         Dim Layers As String = ""
         Dim iRule As Integer
@@ -125,7 +127,11 @@ Public Class ctlFilledAreaFilter
             objRule.RuleType = cwUDTDEF.clsRule.enmRuleType.rtFilter
             'prepare the rule's argument
             For iLayer As Integer = 0 To CheckedListLayers.Items.Count - 1
-                If CheckedListLayers.GetItemCheckState(iLayer) = CheckState.Checked Then
+                ' A check made by keyboard, or on the selected item, changes no selection: ItemCheck
+                ' then comes before the check changes, so that item counts as it will be.
+                Dim State As CheckState = CheckedListLayers.GetItemCheckState(iLayer)
+                If TypeOf e Is ItemCheckEventArgs AndAlso CType(e, ItemCheckEventArgs).Index = iLayer Then State = CType(e, ItemCheckEventArgs).NewValue
+                If State = CheckState.Checked Then
                     ' Prepends each checked layer, so the argument lists layers in reverse order
                     ' with a trailing comma. For example, checked items mapping to layers 1 and 5
                     ' give "5,1,". With nothing checked the argument is "".

@@ -265,7 +265,7 @@ Public Class ctlPadFilter
     ''' Reads the check state of every row and rebuilds the whole argument, rather than toggling the
     ''' one layer that was clicked.
     ''' </summary>
-    Private Sub CheckedListLayers_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles CheckedListLayers.SelectedIndexChanged
+    Private Sub CheckedListLayers_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles CheckedListLayers.SelectedIndexChanged, CheckedListLayers.ItemCheck
         Dim RuleToAdd As New cwUDTDEF.clsRule
         Dim NewRuleArgument As String = ""
         Dim RuleNumber As Integer
@@ -275,7 +275,11 @@ Public Class ctlPadFilter
             RuleToAdd.RuleType = enmRuleType.NetArgument
 
             For NonClassIndex As Integer = 0 To CheckedListLayers.Items.Count - 1
-                If CheckedListLayers.GetItemCheckState(NonClassIndex) = CheckState.Checked Then
+                ' A check made by keyboard, or on the selected item, changes no selection: ItemCheck
+                ' then comes before the check changes, so that item counts as it will be.
+                Dim State As CheckState = CheckedListLayers.GetItemCheckState(NonClassIndex)
+                If TypeOf e Is ItemCheckEventArgs AndAlso CType(e, ItemCheckEventArgs).Index = NonClassIndex Then State = CType(e, ItemCheckEventArgs).NewValue
+                If State = CheckState.Checked Then
                     ' Prepending reverses the order and leaves a trailing comma. For example,
                     ' checked rows mapping to layers 1 and 3 give "3,1,".
                     NewRuleArgument = AddedLayers(NonClassIndex).ToString & "," & NewRuleArgument

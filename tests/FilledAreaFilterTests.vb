@@ -23,5 +23,8 @@ Public Class FilledAreaFilterTests
         FilterAll.Checked = False
         TickLayer(Layers, 0, False)
         Assert.Equal("All 3 filled areas pass the relevant criteria.", Message)
+        ' A keyboard tick on the selected layer changes no selection.
+        Layers.SetItemChecked(0, True)
+        Assert.Equal("Only 2 of 3 filled areas pass the relevant criteria.", Message)
     End Sub
 End Class

@@ -23,6 +23,9 @@ Public Class PadFilterTests
         Find(Of CheckBox)(Filter, "chkFilterPin").Checked = False
         TickLayer(Layers, 1, False)
         Assert.Equal("All 4 pad entities pass the relevant criteria.", Message)
+        ' A keyboard tick on the selected layer changes no selection.
+        Layers.SetItemChecked(1, True)
+        Assert.Equal("Only 2 of 4 pad entities pass the relevant criteria.", Message)
     End Sub
 
     <Theory>
