@@ -235,7 +235,7 @@ Partial Class ctlOutlines
             Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
         Me.chkSoldermaskKeepout.AutoEllipsis = True
         Me.chkSoldermaskKeepout.BackColor = System.Drawing.Color.Transparent
-        Me.chkSoldermaskKeepout.Location = New System.Drawing.Point(9, 31)
+        Me.chkSoldermaskKeepout.Location = New System.Drawing.Point(9, 206)
         Me.chkSoldermaskKeepout.Margin = New System.Windows.Forms.Padding(4)
         Me.chkSoldermaskKeepout.Name = "chkSoldermaskKeepout"
         Me.chkSoldermaskKeepout.Size = New System.Drawing.Size(203, 21)
@@ -336,6 +336,10 @@ Partial Class ctlOutlines
         Me.TabControlPanel3.Style.GradientAngle = -90
         Me.TabControlPanel3.TabIndex = 3
         Me.TabControlPanel3.TabItem = Me.tabOutlines
+        '
+        'chkUserArea
+        '
+        Me.chkUserArea.Visible = False
         '
         'chkPlacementGroup
         '

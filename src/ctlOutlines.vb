@@ -187,6 +187,7 @@ Public Class ctlOutlines
         chkTestPKeepouts.Checked = False
         chkPlacementGroup.Checked = False
         chkOtherOutlines.Checked = False
+        chkSoldermaskKeepout.Checked = False
 
         Dim i As Integer
         ' With nRules = 0 the loop does nothing and every box stays cleared.
@@ -446,6 +447,26 @@ Public Class ctlOutlines
         objrule.RuleType = cwUDTDEF.clsRule.enmRuleType.FilterOut
         objrule.RuleGeometry = cwUDTDEF.clsBaseComponent.ComponentType.SilkKeepOut
         If chkSilkKeepouts.Checked Then
+            objRules.AddExistingRule(objrule)
+        Else
+            objRules.DeleteExistingRule(objrule)
+        End If
+
+        Recalculate()
+        System.Windows.Forms.Cursor.Current = Cursors.Default
+    End Sub
+
+    ''' <summary>
+    ''' Maps to SoldermaskKeepOut, which RefreshRules reads back into chkSoldermaskKeepout.
+    ''' </summary>
+    Private Sub chkSoldermaskKeepout_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkSoldermaskKeepout.CheckedChanged
+        If Not AllowRecalc Then Return
+        System.Windows.Forms.Cursor.Current = Cursors.WaitCursor
+        Dim objrule As New cwUDTDEF.clsRule
+
+        objrule.RuleType = cwUDTDEF.clsRule.enmRuleType.FilterOut
+        objrule.RuleGeometry = cwUDTDEF.clsBaseComponent.ComponentType.SoldermaskKeepOut
+        If chkSoldermaskKeepout.Checked Then
             objRules.AddExistingRule(objrule)
         Else
             objRules.DeleteExistingRule(objrule)

@@ -33,4 +33,18 @@ Public Class OutlinesTests
         Cutouts.Checked = False
         Assert.True(Board.Areas.All(Function(A) A.Passed) And Board.Shape.Extrusions(1).Passed)
     End Sub
+
+    <Fact>
+    Public Sub TheSoldermaskBoxHasItsOwnPlaceAndFollowsItsRule()
+        Dim ECAD As clsUDTDEF = NewBoard(), Rules As New clsRules
+        Dim Filter = Show(New cwFilterCtl.ctlOutlines)
+        Assert.True(Filter.LoadData(ECAD, Rules))
+        Dim Soldermask = Find(Of CheckBox)(Filter, "chkSoldermaskKeepout")
+        Assert.DoesNotContain(Soldermask.Parent.Controls.Cast(Of Control), Function(C) C IsNot Soldermask AndAlso C.Bounds.IntersectsWith(Soldermask.Bounds))
+
+        Soldermask.Checked = True
+        Assert.Equal(Kind.SoldermaskKeepOut, Rules.Rules(0).RuleGeometry)
+        Assert.True(Filter.LoadData(ECAD, New clsRules))
+        Assert.False(Soldermask.Checked)
+    End Sub
 End Class
