@@ -236,9 +236,9 @@ Public Class AdvComponentFilter
 
                         ' RuleArgument is in millimetres, and the slider works in hundredths of
                         ' the display unit. For example, "0.5" mm in mm mode gives CptSize 0.5 and
-                        ' slider 50.
+                        ' slider 50. A size beyond the slider's end puts the slider at that end.
                         CptSize = CDbl(objRules.Rules(i).RuleArgument) / Me.ConvFactor
-                        tbMax.Value = CptSize * 100
+                        tbMax.Value = Math.Min(CptSize * 100, tbMax.Maximum)
                         ' Set after the slider so the box shows CptSize itself rather than the
                         ' slider's Value/100.
                         Me.txtMaxCptSize.Text = CptSize
@@ -280,7 +280,7 @@ Public Class AdvComponentFilter
                         Me.lblUnits1.Enabled = True
                         tbMin.Enabled = True
                         CptSize = CDbl(objRules.Rules(i).RuleArgument) / ConvFactor
-                        tbMin.Value = CptSize * 100
+                        tbMin.Value = Math.Min(CptSize * 100, tbMin.Maximum)
                         Me.txtMinCptSize.Text = CptSize
                         Continue For
                     Case enmRuleType.TopSideOnly
@@ -395,8 +395,8 @@ Public Class AdvComponentFilter
 
     ''' <summary>
     ''' Re-finds the height rules after another rule was deleted, because their indexes may have
-    ''' shifted. The lookup rule is built from the current text, with a blank box meaning "0". If no
-    ''' match is found, the old index is kept.
+    ''' shifted. The lookup rule is built from the current text, with a blank or unparsable box meaning
+    ''' "0". If no match is found, the old index is kept.
     ''' </summary>
     Private Sub RecalcBigSmallRuleNos()
         Dim TestRule As New clsRule
@@ -406,7 +406,7 @@ Public Class AdvComponentFilter
         TestRule.RuleType = enmRuleType.ComponentHeightTooBig
         TestRule.RuleGeometry = clsBaseComponent.ComponentType.ComponentList
 
-        If Me.txtMaxCptSize.Text = "" Then
+        If Not IsNumeric(Me.txtMaxCptSize.Text) Then
             TestRule.RuleArgument = "0"
         Else
             TestRule.RuleArgument = CDbl(Me.txtMaxCptSize.Text) * ConvFactor
@@ -417,7 +417,7 @@ Public Class AdvComponentFilter
 
         TestRule1.RuleType = enmRuleType.ComponentHeightTooSmall
         TestRule1.RuleGeometry = clsBaseComponent.ComponentType.ComponentList
-        If Me.txtMinCptSize.Text = "" Then
+        If Not IsNumeric(Me.txtMinCptSize.Text) Then
             TestRule1.RuleArgument = "0"
         Else
             TestRule1.RuleArgument = CDbl(Me.txtMinCptSize.Text) * ConvFactor
@@ -544,11 +544,11 @@ Public Class AdvComponentFilter
 
         ' This rule is built only to locate an existing "too short" rule through GetRuleNo. Its
         ' argument must match the stored one, so it is derived from the text box exactly as the
-        ' stored value was.
+        ' stored value was: a blank or unparsable box gives "0".
         TestRule.RuleType = enmRuleType.ComponentHeightTooSmall
         TestRule.RuleGeometry = clsBaseComponent.ComponentType.ComponentList
 
-        If Me.txtMinCptSize.Text = "" Then
+        If Not IsNumeric(Me.txtMinCptSize.Text) Then
             TestRule.RuleArgument = "0"
         Else
             TestRule.RuleArgument = CDbl(txtMinCptSize.Text) * ConvFactor
@@ -565,7 +565,7 @@ Public Class AdvComponentFilter
                     BigRuleNo -= 1
                 End If
             End If
-        Else
+        ElseIf chkIncludeSmall.Checked = True Then
             objRules.AddExistingRule(TestRule)
             i = objRules.nRules - 1
         End If
@@ -595,7 +595,7 @@ Public Class AdvComponentFilter
         TestRule.RuleType = enmRuleType.ComponentHeightTooBig
         TestRule.RuleGeometry = clsBaseComponent.ComponentType.ComponentList
 
-        If txtMaxCptSize.Text = "" Then
+        If Not IsNumeric(txtMaxCptSize.Text) Then
             TestRule.RuleArgument = "0"
         Else
             TestRule.RuleArgument = CDbl(txtMaxCptSize.Text) * ConvFactor

@@ -126,6 +126,27 @@ Public Class ComponentFilterTests
         Find(Of DevComponents.DotNetBar.Controls.Slider)(Filter, "tbMax").Value = 200
         Assert.Equal("2", Rules.Rules(1).RuleArgument)
     End Sub
+
+    <Fact>
+    Public Sub AStoredHeightBeyondTheSliderLoadsAndALoneDecimalMarkCountsAsZero()
+        clsOptions.Instance.DisplayUnits = clsOptions.enmDisplayUnits.iMM
+        clsOptions.Instance.FilterComponentsByRules = False
+        Dim ECAD = ComponentBoard(), Rules As New clsRules
+        Rules.AddExistingRule(New clsRule With {.RuleType = clsRule.enmRuleType.ComponentHeightTooBig, .RuleGeometry = clsBaseComponent.ComponentType.ComponentList, .RuleArgument = "9"})
+        Dim Filter = Show(New cwFilterCtl.AdvComponentFilter)
+        Assert.True(Filter.LoadData(ECAD, Rules))
+        Assert.Equal("9", Find(Of TextBox)(Filter, "txtMaxCptSize").Text)
+
+        Dim Shorter = Find(Of CheckBox)(Filter, "chkIncludeSmall"), Top = Find(Of CheckBox)(Filter, "chkFilterTop")
+        Shorter.Checked = True
+        Find(Of TextBox)(Filter, "txtMinCptSize").Text = "."
+        Top.Checked = True
+        Top.Checked = False
+        ' The host drops the rule; unticking then finds none and adds none.
+        Rules.DeleteRule(2)
+        Shorter.Checked = False
+        Assert.Equal(1, Rules.nRules)
+    End Sub
 End Class
 
 Public Class ComponentRuleTests
