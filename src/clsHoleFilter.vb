@@ -202,9 +202,10 @@ Public Class clsHoleFilter
                             tbMax.Enabled = True
                             ' Rule arguments are stored in millimetres and shown in display units,
                             ' so the stored value is divided by the factor here and multiplied by
-                            ' it when written back.
+                            ' it when written back. A size outside the slider's range puts the
+                            ' slider at its nearer end.
                             Dim Temp As Double = CDbl(objRules.Rules(LoopCount).RuleArgument) / ConvFactor
-                            tbMax.Value = CInt(Temp * 1000)
+                            tbMax.Value = Math.Max(tbMax.Minimum, Math.Min(tbMax.Maximum, CInt(Temp * 1000)))
                             txtMaxHoleSize.Text = Temp
                         Case cwUDTDEF.clsRule.enmRuleType.cwIncludeHolesAssociatedWithECAD
                             chkFilterECAD.Checked = True
@@ -227,7 +228,7 @@ Public Class clsHoleFilter
                             lblUnits2.Enabled = True
                             tbMin.Enabled = True
                             Dim Temp As Double = CDbl(objRules.Rules(LoopCount).RuleArgument) / ConvFactor
-                            tbMin.Value = CInt(Temp * 1000)
+                            tbMin.Value = Math.Max(tbMin.Minimum, Math.Min(tbMin.Maximum, CInt(Temp * 1000)))
                             txtMinHoleSize.Text = Temp
                         Case cwUDTDEF.clsRule.enmRuleType.cwIncludeHolesNoAssociation
                             chkFilterUnowned.Checked = True
@@ -330,6 +331,7 @@ Public Class clsHoleFilter
     Private Sub chkIncludeSmall_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles chkIncludeSmall.CheckedChanged
         Dim aRule As New clsRule
         Dim RuleNo As Integer
+        Dim Temp As Double = 0
 
         If AllowRecalc Then
             If chkIncludeSmall.Checked Then
@@ -358,9 +360,13 @@ Public Class clsHoleFilter
                 aRule.RuleGeometry = clsBaseComponent.ComponentType.cwHole
             End If
 
-            ' CDbl reads the text with the current culture, so either decimal mark typed into the
-            ' box is read the way the system locale reads it.
-            aRule.RuleArgument = CStr(CDbl(txtMinHoleSize.Text) * ConvFactor)
+            ' The text is read with the current culture, so either decimal mark typed into the
+            ' box is read the way the system locale reads it. Text that does not parse gives "0".
+            If Double.TryParse(txtMinHoleSize.Text, Temp) Then
+                aRule.RuleArgument = CStr(Temp * ConvFactor)
+            Else
+                aRule.RuleArgument = "0"
+            End If
             If objRules.GetRuleNo(aRule, RuleNo) Then
                 If chkIncludeSmall.Checked Then
                     objRules.Rules(RuleNo).RuleArgument = aRule.RuleArgument
@@ -370,7 +376,7 @@ Public Class clsHoleFilter
                     objRules.DeleteRule(RuleNo + 1)
                     If BigRuleNo > RuleNo Then BigRuleNo -= 1
                 End If
-            Else
+            ElseIf chkIncludeSmall.Checked Then
                 objRules.AddExistingRule(aRule)
                 RuleNo = objRules.nRules - 1
             End If
@@ -399,9 +405,9 @@ Public Class clsHoleFilter
 
             If txtMaxHoleSize.Text = "" Then
                 If lPlated Then
-                    txtMaxHoleSize.Text = CStr(MinPlatedSize / ConvFactor)
+                    txtMaxHoleSize.Text = CStr(MaxPlatedSize / ConvFactor)
                 Else
-                    txtMaxHoleSize.Text = CStr(MinNonPlatedSize / ConvFactor)
+                    txtMaxHoleSize.Text = CStr(MaxNonPlatedSize / ConvFactor)
                 End If
             End If
             aRule.RuleType = clsRule.enmRuleType.cwIncludeIfLargerThan

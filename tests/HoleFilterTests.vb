@@ -50,10 +50,26 @@ Public Class HoleFilterTests
         Larger.Checked = True
         Box.Text = ""
         Larger.Checked = False
-        Assert.Equal(0.3 / 0.0254, CDbl(Box.Text), 6)
+        Assert.Equal(3.2 / 0.0254, CDbl(Box.Text), 6)
         Larger.Checked = True
-        Assert.Equal(0.3, CDbl(Rules.Rules(0).RuleArgument), 6)
+        Assert.Equal(3.2, CDbl(Rules.Rules(0).RuleArgument), 6)
         clsOptions.Instance.DisplayUnits = clsOptions.enmDisplayUnits.iMM
+    End Sub
+
+    <Fact>
+    Public Sub AStoredSizeBeyondTheSliderLoadsAndALoneDecimalMarkCountsAsZero()
+        clsOptions.Instance.DisplayUnits = clsOptions.enmDisplayUnits.iMM
+        Dim ECAD = HoleBoard(), Rules As New clsRules
+        Rules.AddExistingRule(New clsRule With {.RuleType = clsRule.enmRuleType.cwIncludeIfLargerThan, .RuleGeometry = clsBaseComponent.ComponentType.cwVia, .RuleArgument = "5"})
+        Dim Filter = Show(New cwFilterCtl.clsHoleFilter)
+        Assert.True(Filter.LoadData(ECAD, Rules, True))
+        Assert.Equal("5", Find(Of TextBox)(Filter, "txtMaxHoleSize").Text)
+
+        Dim Smaller = Find(Of CheckBox)(Filter, "chkIncludeSmall")
+        Smaller.Checked = True
+        Find(Of TextBox)(Filter, "txtMinHoleSize").Text = "."
+        Smaller.Checked = False
+        Assert.Equal(1, Rules.nRules)
     End Sub
 
     <Fact>
