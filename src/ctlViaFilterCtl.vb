@@ -158,8 +158,9 @@ Public Class ctlViaFilterCtl
                         Me.tbMin.Enabled = True
                         RuleValue = objRules.Rules(i).RuleArgument / ConvFactor
                         ' The rule argument in mm is turned into slider units. A 0.254 mm rule
-                        ' shown in thou is 10, so the slider value is 10000.
-                        Me.tbMin.Value = RuleValue * 1000
+                        ' shown in thou is 10, so the slider value is 10000. A value outside the
+                        ' slider's range puts the slider at its nearer end.
+                        Me.tbMin.Value = Math.Max(tbMin.Minimum, Math.Min(tbMin.Maximum, RuleValue * 1000))
                         Me.txtMinViaSize.Text = RuleValue
                     Case Is = clsRule.enmRuleType.ViaGreater
                         BigRuleNo = i
@@ -168,7 +169,7 @@ Public Class ctlViaFilterCtl
                         Me.lblUnits1.Enabled = True
                         Me.tbMax.Enabled = True
                         RuleValue = objRules.Rules(i).RuleArgument / ConvFactor
-                        Me.tbMax.Value = RuleValue * 1000
+                        Me.tbMax.Value = Math.Max(tbMax.Minimum, Math.Min(tbMax.Maximum, RuleValue * 1000))
                         Me.txtMaxViaSize.Text = RuleValue
                 End Select
             End If
@@ -251,11 +252,12 @@ Public Class ctlViaFilterCtl
                 Me.tbMax.Enabled = False
             End If
 
-            If Me.txtMaxViaSize.Text = "" Then Me.txtMaxViaSize.Text = MinViaSize / ConvFactor
+            If Me.txtMaxViaSize.Text = "" Then Me.txtMaxViaSize.Text = MaxViaSize / ConvFactor
             'create tmp rule to search for bigger rule
             tmp.RuleType = clsRule.enmRuleType.ViaGreater
             tmp.RuleGeometry = clsBaseComponent.ComponentType.Via
-            tmp.RuleArgument = (Me.txtMaxViaSize.Text * ConvFactor)
+            ' Text that does not convert gives "0", as in the TextChanged handlers.
+            tmp.RuleArgument = If(IsNumeric(Me.txtMaxViaSize.Text), Me.txtMaxViaSize.Text * ConvFactor, "0")
             If objRules.GetRuleNo(tmp, RuleIndex) Then
                 If Me.chkIncludeLarge.Checked = True Then
                     objRules.Rules(RuleIndex).RuleArgument = tmp.RuleArgument
@@ -292,7 +294,7 @@ Public Class ctlViaFilterCtl
             'create tmp rule to search for small rule
             tmp.RuleType = clsRule.enmRuleType.ViaLess
             tmp.RuleGeometry = clsBaseComponent.ComponentType.Via
-            tmp.RuleArgument = (Me.txtMinViaSize.Text * ConvFactor)
+            tmp.RuleArgument = If(IsNumeric(Me.txtMinViaSize.Text), Me.txtMinViaSize.Text * ConvFactor, "0")
             If objRules.GetRuleNo(tmp, RuleIndex) Then
                 If Me.chkIncludeSmall.Checked = True Then
                     objRules.Rules(RuleIndex).RuleArgument = tmp.RuleArgument
@@ -302,7 +304,7 @@ Public Class ctlViaFilterCtl
                     ' delete.
                     If BigRuleNo > RuleIndex Then BigRuleNo = BigRuleNo - 1
                 End If
-            Else
+            ElseIf Me.chkIncludeSmall.Checked = True Then
                 objRules.AddExistingRule(tmp)
                 RuleIndex = objRules.nRules - 1
             End If
@@ -366,7 +368,7 @@ Public Class ctlViaFilterCtl
             txtMinViaSize.Text = tbMin.Value / 1000
         End If
     End Sub
-    Private Sub CheckedListLayers_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles CheckedListLayers.SelectedIndexChanged
+    Private Sub CheckedListLayers_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles CheckedListLayers.SelectedIndexChanged, CheckedListLayers.ItemCheck
         Dim rule As New clsRule
         Dim LayerList As String = ""
         Dim ruleNo As Integer
@@ -376,7 +378,12 @@ Public Class ctlViaFilterCtl
             rule.RuleType = clsRule.enmRuleType.Layers
             With Me.CheckedListLayers
                 For ctr As Integer = 0 To .Items.Count - 1
-                    If .GetItemCheckState(ctr) = CheckState.Checked Then
+                    ' A check made by keyboard, or on the selected item, changes no selection:
+                    ' ItemCheck then comes before the check changes, so that item counts as it will
+                    ' be.
+                    Dim State As CheckState = .GetItemCheckState(ctr)
+                    If TypeOf e Is ItemCheckEventArgs AndAlso CType(e, ItemCheckEventArgs).Index = ctr Then State = CType(e, ItemCheckEventArgs).NewValue
+                    If State = CheckState.Checked Then
                         ' Each checked layer number is put in front of the list, with a trailing
                         ' comma. Checked items for layers 2 then 5 give "5,2,".
                         LayerList = AddedLayers.Item(ctr).ToString & "," & LayerList

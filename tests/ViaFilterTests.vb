@@ -26,6 +26,33 @@ Public Class ViaFilterTests
     End Sub
 
     <Fact>
+    Public Sub ASavedSizeBeyondTheSliderLoadsAndBoxesAndKeyboardTicksAreRead()
+        clsOptions.Instance.DisplayUnits = clsOptions.enmDisplayUnits.iMM
+        Dim ECAD As clsUDTDEF = NewBoard(), Rules As New clsRules, Message As String = ""
+        ECAD.Boards(0).Vias.Add(New clsVia(0, 0.3))
+        ECAD.Boards(0).Vias.Add(New clsVia(2, 0.6))
+        Rules.AddExistingRule(New clsRule With {.RuleType = clsRule.enmRuleType.ViaLess, .RuleGeometry = clsBaseComponent.ComponentType.Via, .RuleArgument = "2"})
+        Dim Filter = Show(New cwFilterCtl.ctlViaFilterCtl)
+        AddHandler Filter.SendMessage, Sub(Text, Kind) Message = Text
+        Assert.True(Filter.LoadData(ECAD, Rules))
+        Assert.Equal("2", Find(Of TextBox)(Filter, "txtMinViaSize").Text)
+
+        Dim Larger = Find(Of CheckBox)(Filter, "chkIncludeLarge")
+        Larger.Checked = True
+        Find(Of TextBox)(Filter, "txtMaxViaSize").Text = "."
+        Larger.Checked = False
+        ' The host drops the rule; unticking then finds none and adds none.
+        Rules.DeleteRule(1)
+        Find(Of CheckBox)(Filter, "chkIncludeSmall").Checked = False
+        Assert.Equal(0, Rules.nRules)
+
+        Dim Layers = Find(Of CheckedListBox)(Filter, "CheckedListLayers")
+        Layers.SelectedIndex = 1
+        Layers.SetItemChecked(1, True)
+        Assert.Equal("Only 1 of 2 vias pass the relevant criteria.", Message)
+    End Sub
+
+    <Fact>
     Public Sub SizeRulesReadCirclesOnlyAndLayerListsTakeSeveralLayers()
         Dim ECAD As clsUDTDEF = NewBoard(), Rules As New clsRules
         Dim Board = ECAD.Boards(0)
