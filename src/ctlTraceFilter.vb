@@ -179,9 +179,10 @@ Public Class ctlTraceFilter
                         lblUnits2.Enabled = True
                         tbMax.Enabled = True
                         ' Rule arguments are stored in millimetres. Dividing by ConvFactor
-                        ' converts to display units, and the slider takes that value times 100.
+                        ' converts to display units, and the slider takes that value times 100,
+                        ' or its nearer end when the value lies outside its range.
                         ArgVal = CDbl(objRules.Rules(i).RuleArgument) / ConvFactor
-                        tbMax.Value = CInt(ArgVal * 100)
+                        tbMax.Value = Math.Max(tbMax.Minimum, Math.Min(tbMax.Maximum, CInt(ArgVal * 100)))
                         ' Replaces the text that tbMax_ValueChanged just wrote with the unrounded
                         ' value.
                         txtMaxTraceSize.Text = ArgVal
@@ -192,7 +193,7 @@ Public Class ctlTraceFilter
                         lblUnits1.Enabled = True
                         tbMin.Enabled = True
                         ArgVal = CDbl(objRules.Rules(i).RuleArgument) / ConvFactor
-                        tbMin.Value = CInt(ArgVal * 100)
+                        tbMin.Value = Math.Max(tbMin.Minimum, Math.Min(tbMin.Maximum, CInt(ArgVal * 100)))
                         txtMinTraceSize.Text = ArgVal
                     Case clsRule.enmRuleType.iExclude
                         ' the argument is a comma separated list of layers
@@ -260,11 +261,11 @@ Public Class ctlTraceFilter
         If AllowRecalc Then
             SmallRule.RuleType = clsRule.enmRuleType.iMinimum
             SmallRule.RuleGeometry = clsBaseComponent.ComponentType.Traces
-            If (txtMinTraceSize.Text = "") Then
+            If Not IsNumeric(txtMinTraceSize.Text) Then
                 SmallRule.RuleArgument = "0"
             Else
                 ' Display value times ConvFactor gives millimetres, for example 10 mil * 0.0254 =
-                ' 0.254.
+                ' 0.254. A blank or unparsable box gives "0".
                 SmallRule.RuleArgument = txtMinTraceSize.Text * ConvFactor
             End If
 
@@ -289,7 +290,7 @@ Public Class ctlTraceFilter
         If AllowRecalc Then
             BigRule.RuleType = clsRule.enmRuleType.iMaximum
             BigRule.RuleGeometry = clsBaseComponent.ComponentType.Traces
-            If (txtMaxTraceSize.Text = "") Then
+            If Not IsNumeric(txtMaxTraceSize.Text) Then
                 BigRule.RuleArgument = "0"
             Else
                 BigRule.RuleArgument = txtMaxTraceSize.Text * ConvFactor
@@ -377,7 +378,7 @@ Public Class ctlTraceFilter
         txtMinTraceSize.Text = CDbl(tbMin.Value / 100.0#)
     End Sub
 
-    Private Sub CheckedListLayers_SelectedIndexChanged(ByVal sender As Object, ByVal e As EventArgs) Handles CheckedListLayers.SelectedIndexChanged
+    Private Sub CheckedListLayers_SelectedIndexChanged(ByVal sender As Object, ByVal e As EventArgs) Handles CheckedListLayers.SelectedIndexChanged, CheckedListLayers.ItemCheck
         Dim ChkRule As New clsRule
         Dim Arg As String = ""
         Dim nRuleNo As Integer
@@ -386,9 +387,12 @@ Public Class ctlTraceFilter
             ChkRule.RuleGeometry = clsBaseComponent.ComponentType.Traces
             ChkRule.RuleType = clsRule.enmRuleType.iExclude
             ' The exclusion list is rebuilt from every checked item, not just the one that
-            ' changed.
+            ' changed. A check made by keyboard, or on the selected item, changes no selection:
+            ' ItemCheck then comes before the check changes, so that item counts as it will be.
             For i As Integer = 0 To CheckedListLayers.Items.Count - 1
-                If CheckedListLayers.GetItemCheckState(i) = CheckState.Checked Then
+                Dim State As CheckState = CheckedListLayers.GetItemCheckState(i)
+                If TypeOf e Is ItemCheckEventArgs AndAlso CType(e, ItemCheckEventArgs).Index = i Then State = CType(e, ItemCheckEventArgs).NewValue
+                If State = CheckState.Checked Then
                     ' convert the layer name into arg_buffer form
                     Arg = AddedLayers(i).ToString & "," & Arg
                 End If

@@ -30,6 +30,30 @@ Public Class TraceFilterTests
     End Sub
 
     <Fact>
+    Public Sub AStoredWidthBeyondTheSliderLoadsAndBoxesAndKeyboardTicksAreRead()
+        clsOptions.Instance.DisplayUnits = clsOptions.enmDisplayUnits.iMM
+        Dim ECAD As clsUDTDEF = NewBoard(), Rules As New clsRules, Message As String = ""
+        ECAD.Boards(0).Traces.Add(New clsTrace(0, 0.1))
+        ECAD.Boards(0).Traces.Add(New clsTrace(2, 0.5))
+        Rules.AddExistingRule(New clsRule With {.RuleType = clsRule.enmRuleType.iMinimum, .RuleGeometry = clsBaseComponent.ComponentType.Traces, .RuleArgument = "0"})
+        Dim Filter = Show(New cwFilterCtl.ctlTraceFilter)
+        AddHandler Filter.SendMessage, Sub(Text, Kind) Message = Text
+        Assert.True(Filter.LoadData(ECAD, Rules))
+        Assert.Equal("0", Find(Of TextBox)(Filter, "txtMinTraceSize").Text)
+
+        Dim Wider = Find(Of CheckBox)(Filter, "chkIncludeLarge")
+        Wider.Checked = True
+        Find(Of TextBox)(Filter, "txtMaxTraceSize").Text = ".."
+        Wider.Checked = False
+        Assert.Equal(1, Rules.nRules)
+
+        Dim Layers = Find(Of CheckedListBox)(Filter, "CheckedListLayers")
+        Layers.SelectedIndex = 0
+        Layers.SetItemChecked(0, True)
+        Assert.Equal("Only 1 of 2 traces pass the relevant criteria (1 filtered out).", Message)
+    End Sub
+
+    <Fact>
     Public Sub NarrowerAndLayerRulesFilterTheirTraces()
         Dim ECAD As clsUDTDEF = NewBoard(), Rules As New clsRules
         Dim Board = ECAD.Boards(0)
