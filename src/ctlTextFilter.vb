@@ -169,10 +169,10 @@ Public Class ctlTextFilter
                         lblUnits2.Enabled = True
                         tbMax.Enabled = True
                         ' CInt rounds to a whole display unit before the *100, so the slider lands
-                        ' on a whole unit. Setting Value fires tbMax_ValueChanged and overwrites
-                        ' the text box, so the next line must come after it for the exact value to
-                        ' win.
-                        tbMax.Value = CInt(CDbl(objRules.Rules(iRule).RuleArgument) / ConvFactor) * 100
+                        ' on a whole unit, or on its nearer end for a value outside its range.
+                        ' Setting Value fires tbMax_ValueChanged and overwrites the text box, so
+                        ' the next line must come after it for the exact value to win.
+                        tbMax.Value = Math.Max(tbMax.Minimum, Math.Min(tbMax.Maximum, CInt(CDbl(objRules.Rules(iRule).RuleArgument) / ConvFactor) * 100))
                         txtMaxTextSize.Text = CStr(CDbl(objRules.Rules(iRule).RuleArgument) / ConvFactor)
                     Case enmRuleType.tSmallerThanRule
                         SmallRule = objRules.Rules(iRule)
@@ -182,7 +182,7 @@ Public Class ctlTextFilter
                         tbMin.Enabled = True
                         ' Same ordering as the max slider: the slider is set first, then the exact
                         ' text overwrites what ValueChanged wrote.
-                        tbMin.Value = CInt(CDbl(objRules.Rules(iRule).RuleArgument) / ConvFactor) * 100
+                        tbMin.Value = Math.Max(tbMin.Minimum, Math.Min(tbMin.Maximum, CInt(CDbl(objRules.Rules(iRule).RuleArgument) / ConvFactor) * 100))
                         txtMinTextSize.Text = CStr(CDbl(objRules.Rules(iRule).RuleArgument) / ConvFactor)
                     Case enmRuleType.tStringExclude
                         ExcludeRule = objRules.Rules(iRule)
@@ -253,11 +253,11 @@ Public Class ctlTextFilter
             ' the object AddExistingRule was given.
             SmallRule.RuleType = enmRuleType.tSmallerThanRule
             SmallRule.RuleGeometry = 21
-            If (txtMinTextSize.Text = "") Then
+            If Not IsNumeric(txtMinTextSize.Text) Then
                 SmallRule.RuleArgument = "0"
             Else
                 ' Rules hold board units: text times ConvFactor. For example, 5 in/1000 * 0.0254 =
-                ' 0.127.
+                ' 0.127. A blank or unparsable box gives "0".
                 SmallRule.RuleArgument = CStr(CDbl(txtMinTextSize.Text) * ConvFactor)
             End If
             If (chkIncludeSmall.Checked = True) Then
@@ -281,7 +281,7 @@ Public Class ctlTextFilter
         If (AllowRecalc = True) Then
             BigRule.RuleType = enmRuleType.tGreaterThanRule
             BigRule.RuleGeometry = 21
-            If (txtMaxTextSize.Text = "") Then
+            If Not IsNumeric(txtMaxTextSize.Text) Then
                 BigRule.RuleArgument = "0"
             Else
                 BigRule.RuleArgument = CStr(CDbl(txtMaxTextSize.Text) * ConvFactor)

@@ -35,6 +35,24 @@ Public Class TextFilterTests
     End Sub
 
     <Fact>
+    Public Sub AStoredHeightBeyondTheSliderLoadsAndALoneDecimalMarkCountsAsZero()
+        clsOptions.Instance.DisplayUnits = clsOptions.enmDisplayUnits.iMM
+        Dim ECAD = NoteBoard(), Rules As New clsRules
+        Rules.AddExistingRule(New clsRule With {.RuleType = clsRule.enmRuleType.tGreaterThanRule, .RuleGeometry = 21, .RuleArgument = "5"})
+        Dim Filter = Show(New cwFilterCtl.ctlTextFilter)
+        Assert.True(Filter.LoadData(ECAD, Rules))
+        Assert.Equal("5", Find(Of TextBox)(Filter, "txtMaxTextSize").Text)
+
+        Find(Of TextBox)(Filter, "txtMaxTextSize").Text = "."
+        Find(Of CheckBox)(Filter, "chkIncludeLarge").Checked = False
+        Dim Shorter = Find(Of CheckBox)(Filter, "chkIncludeSmall")
+        Shorter.Checked = True
+        Find(Of TextBox)(Filter, "txtMinTextSize").Text = "."
+        Shorter.Checked = False
+        Assert.Equal(0, Rules.nRules)
+    End Sub
+
+    <Fact>
     Public Sub ShorterAndDontContainRulesFilterAndAnEmptyTextFiltersNothing()
         Dim ECAD = NoteBoard(), Rules As New clsRules
         Dim Board = ECAD.Boards(0)
