@@ -19,13 +19,8 @@ Public Class clsUDTDEF
 End Class
 
 Public Class clsLayer
-    ''' <summary>
-    ''' The controls name the conductive kind in three ways; all are one value.
-    ''' </summary>
     Public Enum layerType
         Conductive = 0
-        ltConductive = 0
-        iConductive = 0
         NonConductive = 1
     End Enum
 

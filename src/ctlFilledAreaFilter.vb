@@ -41,7 +41,7 @@ Public Class ctlFilledAreaFilter
                 AddedLayers.Clear()
             End If
             For iLayer As Integer = 0 To objECAD.nLayers - 1
-                If objECAD.Layers(iLayer).type = cwUDTDEF.clsLayer.layerType.ltConductive Then  'drill layers not supported
+                If objECAD.Layers(iLayer).type = cwUDTDEF.clsLayer.layerType.Conductive Then  'drill layers not supported
                     CheckedListLayers.Items.Add(objECAD.Layers(iLayer).name)
                     AddedLayers.Add(iLayer)
                 End If

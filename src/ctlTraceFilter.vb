@@ -129,7 +129,7 @@ Public Class ctlTraceFilter
                 AddedLayers.Clear()
             End If
             For i = 0 To objECAD.nLayers - 1
-                If objECAD.Layers(i).type = clsLayer.layerType.iConductive Then
+                If objECAD.Layers(i).type = clsLayer.layerType.Conductive Then
                     CheckedListLayers.Items.Add(objECAD.Layers(i).name)
                     AddedLayers.Add(i)
                 End If

@@ -93,7 +93,7 @@ Public Class ctlViaFilterCtl
             ' AddedLayers(n).
             If AddedLayers IsNot Nothing Then AddedLayers.Clear()
             For layer As Integer = 0 To objECAD.nLayers - 1
-                If objECAD.Layers(layer).type = clsLayer.layerType.conductive Then
+                If objECAD.Layers(layer).type = clsLayer.layerType.Conductive Then
                     ' hopefully each conductive layer will be present in the list only once
                     Me.CheckedListLayers.Items.Add(objECAD.Layers(layer).name)
                     AddedLayers.Add(layer)
