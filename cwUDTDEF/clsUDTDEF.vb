@@ -3,11 +3,6 @@
 ''' that layer-list rules refer to by index.
 ''' </summary>
 Public Class clsUDTDEF
-    Public Enum enmBaseUnits
-        cwUnitMetric = 0
-        cwUnitImperial = 1
-    End Enum
-
     Public ReadOnly Property Boards As New List(Of clsBoard)
     Public ReadOnly Property Layers As New List(Of clsLayer)
 

@@ -129,10 +129,9 @@ Public Class AdvComponentFilter
             objRules = objRulesIn
 
 
-            ' DisplayUnits 1 selects thousandths of an inch. Any other value is treated as
-            ' millimetres.
+            ' iMil selects thousandths of an inch. Any other value is treated as millimetres.
             Select Case clsOptions.Instance.DisplayUnits
-                Case 1
+                Case enmDisplayUnits.iMil
                     Me.lblUnits1.Text = langStr(1015)
                     Me.lblUnits2.Text = langStr(1015)
                     ConvFactor = UnitsThou

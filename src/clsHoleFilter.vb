@@ -78,7 +78,7 @@ Public Class clsHoleFilter
 
             Dim DisplayUnitsString As String
             Select Case cwOPTDEF.clsOptions.Instance.DisplayUnits
-                Case clsUDTDEF.enmBaseUnits.cwUnitImperial
+                Case cwOPTDEF.clsOptions.enmDisplayUnits.iMil
                     DisplayUnitsString = cwLanguage.clsLanguage.langStr(1015) ' Thou
                     ' One thou is 0.0254 mm, so dividing a size in millimetres by this factor
                     ' gives thou; with metric units the factor is 1.

@@ -79,7 +79,7 @@ Public Class ctlTextFilter
             nNotes = objECAD.Boards(0).nNotes
             Dim MaxTemp As Double, MinTemp As Double
             Select Case cwOPTDEF.clsOptions.Instance.DisplayUnits
-                Case 1
+                Case cwOPTDEF.clsOptions.enmDisplayUnits.iMil
                     strUnits = cwLanguage.clsLanguage.langStr(1015)
                     ' Thousandths of an inch: one in/1000 is 0.0254 board units.
                     ConvFactor = UnitsThou

@@ -59,7 +59,7 @@ Public Class ctlViaFilterCtl
             objECAD = objECADIn
             objRules = objRulesIn
             Select Case clsOptions.Instance.DisplayUnits
-                Case Is = 1
+                Case clsOptions.enmDisplayUnits.iMil
                     UnitLabel = clsLanguage.langStr(1015) ' Thou
                     ConvFactor = UnitsThou
                 Case Else
