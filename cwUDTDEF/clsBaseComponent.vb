@@ -4,7 +4,7 @@
 ''' </summary>
 Public MustInherit Class clsBaseComponent
     ''' <summary>
-    ''' The geometry a rule applies to. Notes are 21, the value ctlTextFilter writes.
+    ''' The geometry a rule applies to. Notes keep the value 21.
     ''' </summary>
     Public Enum ComponentType
         ComponentList = 0

@@ -157,9 +157,9 @@ Public Class ctlTextFilter
         lblUnits1.Enabled = False
         tbMin.Enabled = False
         For iRule = 0 To objRules.nRules - 1
-            ' Only enabled rules with geometry 21, the value this control writes on its own rules,
-            ' are shown here.
-            If (objRules.Rules(iRule).RuleGeometry = 21 And objRules.Rules(iRule).Enabled = True) Then
+            ' Only enabled rules with the note geometry, which this control writes on its own
+            ' rules, are shown here.
+            If (objRules.Rules(iRule).RuleGeometry = cwUDTDEF.clsBaseComponent.ComponentType.Note And objRules.Rules(iRule).Enabled = True) Then
                 Select Case objRules.Rules(iRule).RuleType
                     Case enmRuleType.tGreaterThanRule
                         ' The handlers edit these rule objects, so they must be the stored rules.
@@ -252,7 +252,7 @@ Public Class ctlTextFilter
             ' The same rule instance is reused for every toggle, so DeleteExistingRule receives
             ' the object AddExistingRule was given.
             SmallRule.RuleType = enmRuleType.tSmallerThanRule
-            SmallRule.RuleGeometry = 21
+            SmallRule.RuleGeometry = cwUDTDEF.clsBaseComponent.ComponentType.Note
             If Not IsNumeric(txtMinTextSize.Text) Then
                 SmallRule.RuleArgument = "0"
             Else
@@ -280,7 +280,7 @@ Public Class ctlTextFilter
         'collect the last best set of upper limits
         If (AllowRecalc = True) Then
             BigRule.RuleType = enmRuleType.tGreaterThanRule
-            BigRule.RuleGeometry = 21
+            BigRule.RuleGeometry = cwUDTDEF.clsBaseComponent.ComponentType.Note
             If Not IsNumeric(txtMaxTextSize.Text) Then
                 BigRule.RuleArgument = "0"
             Else
@@ -390,7 +390,7 @@ Public Class ctlTextFilter
         'if enabling of this style is selected include the exclude rule and enable the display control
         If (AllowRecalc = True) Then
             ExcludeRule.RuleType = enmRuleType.tStringExclude
-            ExcludeRule.RuleGeometry = 21
+            ExcludeRule.RuleGeometry = cwUDTDEF.clsBaseComponent.ComponentType.Note
             ExcludeRule.RuleArgument = txtFilterOut.Text
             If (chkIncludeText.Checked = True) Then
                 txtFilterOut.Enabled = True
@@ -409,7 +409,7 @@ Public Class ctlTextFilter
         'if enabling of this style is selected include the include rule and enable the display control
         If (AllowRecalc = True) Then
             IncludeRule.RuleType = enmRuleType.tStringInclude
-            IncludeRule.RuleGeometry = 21
+            IncludeRule.RuleGeometry = cwUDTDEF.clsBaseComponent.ComponentType.Note
             IncludeRule.RuleArgument = txtFilterIn.Text
             If (chkExcludeText.Checked = True) Then
                 txtFilterIn.Enabled = True

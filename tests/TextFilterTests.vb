@@ -38,7 +38,7 @@ Public Class TextFilterTests
     Public Sub AStoredHeightBeyondTheSliderLoadsAndALoneDecimalMarkCountsAsZero()
         clsOptions.Instance.DisplayUnits = clsOptions.enmDisplayUnits.iMM
         Dim ECAD = NoteBoard(), Rules As New clsRules
-        Rules.AddExistingRule(New clsRule With {.RuleType = clsRule.enmRuleType.tGreaterThanRule, .RuleGeometry = 21, .RuleArgument = "5"})
+        Rules.AddExistingRule(New clsRule With {.RuleType = clsRule.enmRuleType.tGreaterThanRule, .RuleGeometry = clsBaseComponent.ComponentType.Note, .RuleArgument = "5"})
         Dim Filter = Show(New cwFilterCtl.ctlTextFilter)
         Assert.True(Filter.LoadData(ECAD, Rules))
         Assert.Equal("5", Find(Of TextBox)(Filter, "txtMaxTextSize").Text)
@@ -56,7 +56,7 @@ Public Class TextFilterTests
     Public Sub ShorterAndDontContainRulesFilterAndAnEmptyTextFiltersNothing()
         Dim ECAD = NoteBoard(), Rules As New clsRules
         Dim Board = ECAD.Boards(0)
-        Rules.AddExistingRule(New clsRule With {.RuleType = clsRule.enmRuleType.tStringInclude, .RuleGeometry = 21, .RuleArgument = "do not"})
+        Rules.AddExistingRule(New clsRule With {.RuleType = clsRule.enmRuleType.tStringInclude, .RuleGeometry = clsBaseComponent.ComponentType.Note, .RuleArgument = "do not"})
         Board.ApplyAnnotationRules(Rules)
         Assert.Equal({False, True, False}, Board.Notes.Select(Function(N) N.Passed).ToArray())
         Rules.Rules(0).RuleArgument = ""
