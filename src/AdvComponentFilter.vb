@@ -57,7 +57,7 @@ Public Class AdvComponentFilter
         ShortAppName = clsOptions.Instance.ShortAppName
 
         ' Called directly because the suppressed CheckedChanged handler will not do it.
-        Me.SupressRulesFrame(clsOptions.Instance.FilterComponentsByRules)
+        Me.EnableRulesFrame(clsOptions.Instance.FilterComponentsByRules)
         Me.chkFilterbyName.Checked = clsOptions.Instance.FilterComponentsByRules
         TranslateForm()
     End Sub
@@ -118,8 +118,8 @@ Public Class AdvComponentFilter
     End Sub
 
     Public Function LoadData(ByRef objECADIn As clsUDTDEF, ByRef objRulesIn As clsRules) As Boolean
-        Dim BoardWidth As Double = 0
-        Dim BoardHeightSet As Boolean = False
+        Dim MaxCptHeight As Double = 0
+        Dim MaxCptHeightSet As Boolean = False
         Try
             ' Suppress handlers while controls are reloaded from the new rule set. Every exit
             ' through the Try path sets this back to True.
@@ -143,22 +143,22 @@ Public Class AdvComponentFilter
 
             'Find largest component height (z direction)
             Dim i As Integer
-            ' With no components, BoardWidth stays 0 and the slider ceiling becomes 100, which is
+            ' With no components, MaxCptHeight stays 0 and the slider ceiling becomes 100, which is
             ' one display unit.
             For i = 0 To objECAD.Boards(0).nComponents - 1
-                If BoardHeightSet = False Then
-                    BoardWidth = objECAD.Boards(0).Components(i).Height
-                    BoardHeightSet = True
+                If MaxCptHeightSet = False Then
+                    MaxCptHeight = objECAD.Boards(0).Components(i).Height
+                    MaxCptHeightSet = True
                 End If
-                If objECAD.Boards(0).Components(i).Height > BoardWidth Then
-                    BoardWidth = objECAD.Boards(0).Components(i).Height
+                If objECAD.Boards(0).Components(i).Height > MaxCptHeight Then
+                    MaxCptHeight = objECAD.Boards(0).Components(i).Height
                 End If
             Next
 
             ' Tallest height converted to display units, scaled to slider hundredths, plus one
             ' display unit of headroom. For example, 2.54 mm in thou gives 2.54/0.0254 = 100, then
             ' *100 = 10000, then +100 = 10100, which the slider shows as 101.
-            Me.tbMaxVal = Math.Round(((BoardWidth / ConvFactor) * 100) + 100, 3)
+            Me.tbMaxVal = Math.Round(((MaxCptHeight / ConvFactor) * 100) + 100, 3)
 
             tbMax.Minimum = 0
             tbMax.Maximum = tbMaxVal
@@ -218,9 +218,9 @@ Public Class AdvComponentFilter
             ' Only enabled rules with ComponentList geometry are reflected. Any such rule turns
             ' rule filtering on and saves that option. Because AllowRecalc is False, the checkbox
             ' handler will not run, so its work is repeated here.
-            If CType(objRules.Rules(i).RuleGeometry, clsBaseComponent.ComponentType) = clsBaseComponent.ComponentType.ComponentList And objRules.Rules(i).Enabled Then
+            If objRules.Rules(i).RuleGeometry = clsBaseComponent.ComponentType.ComponentList And objRules.Rules(i).Enabled Then
                 Me.chkFilterbyName.Checked = True
-                Me.SupressRulesFrame(True)
+                Me.EnableRulesFrame(True)
                 clsOptions.Instance.FilterComponentsByRules = True
                 clsOptions.Instance.Save()
                 Me.objRules.EnableAdvancedComponentRules(True)
@@ -308,24 +308,24 @@ Public Class AdvComponentFilter
     ''' </summary>
     Private Function Recalculate() As Boolean
         Dim ComponentCount As Integer
-        Dim sngComponentCount As Integer = 0
+        Dim PassingComponentCount As Integer = 0
         Try
             If AllowRecalc = False Then Return True
 
             Me.objECAD.Boards(0).ApplyComponentRules(Me.objRules)
 
             'Now get the info about the number of components
-            ComponentCount = objECAD.Boards(0).nComponentInstancesOfType(True, True, sngComponentCount)
+            ComponentCount = objECAD.Boards(0).nComponentInstancesOfType(True, True, PassingComponentCount)
 
             If ComponentCount = 0 Then
                 RaiseEvent SendMessage(langStr(205), 2)
             Else
                 ' When the two counts differ, their difference is passed as the third message
                 ' argument.
-                If ComponentCount = sngComponentCount Then
+                If ComponentCount = PassingComponentCount Then
                     RaiseEvent SendMessage(langStr(289, ComponentCount.ToString), 2)
                 Else
-                    RaiseEvent SendMessage(langStr(290, ComponentCount.ToString, sngComponentCount.ToString, (ComponentCount - sngComponentCount)), 1)
+                    RaiseEvent SendMessage(langStr(290, ComponentCount.ToString, PassingComponentCount.ToString, (ComponentCount - PassingComponentCount)), 1)
                 End If
             End If
 
@@ -379,7 +379,7 @@ Public Class AdvComponentFilter
     ''' <summary>
     ''' Passing True enables the rule controls and passing False disables them.
     ''' </summary>
-    Private Sub SupressRulesFrame(ByVal Enabled As Boolean)
+    Private Sub EnableRulesFrame(ByVal Enabled As Boolean)
         Me.cboFilterType.Enabled = Enabled
         Me.cboFilterObjects.Enabled = Enabled
         Me.lblInclude.Enabled = Enabled
@@ -398,30 +398,30 @@ Public Class AdvComponentFilter
     ''' "0". If no match is found, the old index is kept.
     ''' </summary>
     Private Sub RecalcBigSmallRuleNos()
-        Dim TestRule As New clsRule
-        Dim TestRule1 As New clsRule
+        Dim BigRule As New clsRule
+        Dim SmallRule As New clsRule
         Dim i As Integer
 
-        TestRule.RuleType = enmRuleType.ComponentHeightTooBig
-        TestRule.RuleGeometry = clsBaseComponent.ComponentType.ComponentList
+        BigRule.RuleType = enmRuleType.ComponentHeightTooBig
+        BigRule.RuleGeometry = clsBaseComponent.ComponentType.ComponentList
 
         If Not IsNumeric(Me.txtMaxCptSize.Text) Then
-            TestRule.RuleArgument = "0"
+            BigRule.RuleArgument = "0"
         Else
-            TestRule.RuleArgument = CDbl(Me.txtMaxCptSize.Text) * ConvFactor
+            BigRule.RuleArgument = CDbl(Me.txtMaxCptSize.Text) * ConvFactor
         End If
-        If Me.objRules.GetRuleNo(TestRule, i) Then
+        If Me.objRules.GetRuleNo(BigRule, i) Then
             BigRuleNo = i
         End If
 
-        TestRule1.RuleType = enmRuleType.ComponentHeightTooSmall
-        TestRule1.RuleGeometry = clsBaseComponent.ComponentType.ComponentList
+        SmallRule.RuleType = enmRuleType.ComponentHeightTooSmall
+        SmallRule.RuleGeometry = clsBaseComponent.ComponentType.ComponentList
         If Not IsNumeric(Me.txtMinCptSize.Text) Then
-            TestRule1.RuleArgument = "0"
+            SmallRule.RuleArgument = "0"
         Else
-            TestRule1.RuleArgument = CDbl(Me.txtMinCptSize.Text) * ConvFactor
+            SmallRule.RuleArgument = CDbl(Me.txtMinCptSize.Text) * ConvFactor
         End If
-        If Me.objRules.GetRuleNo(TestRule1, i) Then
+        If Me.objRules.GetRuleNo(SmallRule, i) Then
             SmallRuleNo = i
         End If
     End Sub
@@ -512,7 +512,7 @@ Public Class AdvComponentFilter
             Cursor.Current = Cursors.WaitCursor
 
             If Me.AllowRecalc = True Then
-                Me.SupressRulesFrame(chkFilterbyName.Checked)
+                Me.EnableRulesFrame(chkFilterbyName.Checked)
                 clsOptions.Instance.FilterComponentsByRules = chkFilterbyName.Checked
                 clsOptions.Instance.Save()
                 Me.objRules.EnableAdvancedComponentRules(chkFilterbyName.Checked)
@@ -625,15 +625,15 @@ Public Class AdvComponentFilter
     Private Sub chkFilterTop_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles chkFilterTop.CheckedChanged
         If AllowRecalc Then
             Cursor.Current = Cursors.WaitCursor
-            Dim TestRule_fup As New clsRule
-            TestRule_fup.RuleType = enmRuleType.TopSideOnly
-            TestRule_fup.RuleGeometry = clsBaseComponent.ComponentType.ComponentList
+            Dim TestRule As New clsRule
+            TestRule.RuleType = enmRuleType.TopSideOnly
+            TestRule.RuleGeometry = clsBaseComponent.ComponentType.ComponentList
             If chkFilterTop.Checked = True Then
-                objRules.AddExistingRule(TestRule_fup)
+                objRules.AddExistingRule(TestRule)
             Else
                 ' Removing a rule can shift the height rules' indexes, so they are looked up
                 ' again. Adding appends at the end and leaves them unchanged.
-                objRules.DeleteExistingRule(TestRule_fup)
+                objRules.DeleteExistingRule(TestRule)
                 RecalcBigSmallRuleNos()
             End If
             Call Recalculate()
@@ -644,13 +644,13 @@ Public Class AdvComponentFilter
     Private Sub chkFilterBottom_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles chkFilterBottom.CheckedChanged
         If AllowRecalc Then
             Cursor.Current = Cursors.WaitCursor
-            Dim TestRule_flow As New clsRule
-            TestRule_flow.RuleType = enmRuleType.BottomSideOnly
-            TestRule_flow.RuleGeometry = clsBaseComponent.ComponentType.ComponentList
+            Dim TestRule As New clsRule
+            TestRule.RuleType = enmRuleType.BottomSideOnly
+            TestRule.RuleGeometry = clsBaseComponent.ComponentType.ComponentList
             If chkFilterBottom.Checked = True Then
-                objRules.AddExistingRule(TestRule_flow)
+                objRules.AddExistingRule(TestRule)
             Else
-                objRules.DeleteExistingRule(TestRule_flow)
+                objRules.DeleteExistingRule(TestRule)
                 RecalcBigSmallRuleNos()
             End If
             Call Recalculate()
@@ -661,13 +661,13 @@ Public Class AdvComponentFilter
     Private Sub chkFilterPlaced_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles chkFilterPlaced.CheckedChanged
         If AllowRecalc Then
             Cursor.Current = Cursors.WaitCursor
-            Dim TestRule_frm As New clsRule
-            TestRule_frm.RuleType = enmRuleType.PlacedOnly
-            TestRule_frm.RuleGeometry = clsBaseComponent.ComponentType.ComponentList
+            Dim TestRule As New clsRule
+            TestRule.RuleType = enmRuleType.PlacedOnly
+            TestRule.RuleGeometry = clsBaseComponent.ComponentType.ComponentList
             If chkFilterPlaced.Checked = True Then
-                objRules.AddExistingRule(TestRule_frm)
+                objRules.AddExistingRule(TestRule)
             Else
-                objRules.DeleteExistingRule(TestRule_frm)
+                objRules.DeleteExistingRule(TestRule)
                 RecalcBigSmallRuleNos()
             End If
             Call Recalculate()
@@ -677,13 +677,13 @@ Public Class AdvComponentFilter
     Private Sub chkFilterUnplaced_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles chkFilterUnplaced.CheckedChanged
         If AllowRecalc Then
             Cursor.Current = Cursors.WaitCursor
-            Dim TestRule_ffl As New clsRule
-            TestRule_ffl.RuleType = enmRuleType.UnplacedOnly
-            TestRule_ffl.RuleGeometry = clsBaseComponent.ComponentType.ComponentList
+            Dim TestRule As New clsRule
+            TestRule.RuleType = enmRuleType.UnplacedOnly
+            TestRule.RuleGeometry = clsBaseComponent.ComponentType.ComponentList
             If chkFilterUnplaced.Checked = True Then
-                objRules.AddExistingRule(TestRule_ffl)
+                objRules.AddExistingRule(TestRule)
             Else
-                objRules.DeleteExistingRule(TestRule_ffl)
+                objRules.DeleteExistingRule(TestRule)
                 RecalcBigSmallRuleNos()
             End If
             Call Recalculate()
@@ -694,13 +694,13 @@ Public Class AdvComponentFilter
     Private Sub chkFilterMCAD_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles chkFilterMCAD.CheckedChanged
         If AllowRecalc Then
             Cursor.Current = Cursors.WaitCursor
-            Dim TestRule_fdXF As New clsRule
-            TestRule_fdXF.RuleType = enmRuleType.MCADOnly
-            TestRule_fdXF.RuleGeometry = clsBaseComponent.ComponentType.ComponentList
+            Dim TestRule As New clsRule
+            TestRule.RuleType = enmRuleType.MCADOnly
+            TestRule.RuleGeometry = clsBaseComponent.ComponentType.ComponentList
             If Me.chkFilterMCAD.Checked = True Then
-                Me.objRules.AddExistingRule(TestRule_fdXF)
+                Me.objRules.AddExistingRule(TestRule)
             Else
-                objRules.DeleteExistingRule(TestRule_fdXF)
+                objRules.DeleteExistingRule(TestRule)
                 RecalcBigSmallRuleNos()
             End If
             Call Recalculate()
@@ -711,13 +711,13 @@ Public Class AdvComponentFilter
     Private Sub chkFilterECAD_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles chkFilterECAD.CheckedChanged
         If AllowRecalc Then
             Cursor.Current = Cursors.WaitCursor
-            Dim TestRule_ffe As New clsRule
-            TestRule_ffe.RuleType = enmRuleType.ECADOnly
-            TestRule_ffe.RuleGeometry = clsBaseComponent.ComponentType.ComponentList
+            Dim TestRule As New clsRule
+            TestRule.RuleType = enmRuleType.ECADOnly
+            TestRule.RuleGeometry = clsBaseComponent.ComponentType.ComponentList
             If chkFilterECAD.Checked = True Then
-                objRules.AddExistingRule(TestRule_ffe)
+                objRules.AddExistingRule(TestRule)
             Else
-                objRules.DeleteExistingRule(TestRule_ffe)
+                objRules.DeleteExistingRule(TestRule)
                 RecalcBigSmallRuleNos()
             End If
             Call Recalculate()
@@ -785,11 +785,11 @@ Public Class AdvComponentFilter
     Private Sub tbMax_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles tbMax.ValueChanged
         ' The slider is in hundredths, so 1250 becomes "12.5". Setting the text fires TextChanged,
         ' and while AllowRecalc is True each slider move updates the rule and recounts.
-        Me.txtMaxCptSize.Text = CDbl((Me.tbMax.Value / 100))
+        Me.txtMaxCptSize.Text = Me.tbMax.Value / 100
     End Sub
 
     Private Sub tbMin_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles tbMin.ValueChanged
-        Me.txtMinCptSize.Text = CDbl((Me.tbMin.Value / 100))
+        Me.txtMinCptSize.Text = Me.tbMin.Value / 100
     End Sub
 #End Region
 
