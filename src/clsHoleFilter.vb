@@ -204,9 +204,9 @@ Public Class clsHoleFilter
                             ' so the stored value is divided by the factor here and multiplied by
                             ' it when written back. A size outside the slider's range puts the
                             ' slider at its nearer end.
-                            Dim Temp As Double = CDbl(objRules.Rules(LoopCount).RuleArgument) / ConvFactor
-                            tbMax.Value = Math.Max(tbMax.Minimum, Math.Min(tbMax.Maximum, CInt(Temp * 1000)))
-                            txtMaxHoleSize.Text = Temp
+                            Dim HoleSize As Double = CDbl(objRules.Rules(LoopCount).RuleArgument) / ConvFactor
+                            tbMax.Value = Math.Max(tbMax.Minimum, Math.Min(tbMax.Maximum, CInt(HoleSize * 1000)))
+                            txtMaxHoleSize.Text = HoleSize
                         Case cwUDTDEF.clsRule.enmRuleType.cwIncludeHolesAssociatedWithECAD
                             chkFilterECAD.Checked = True
                         Case cwUDTDEF.clsRule.enmRuleType.cwIncludeHolesAssociatedWithMCAD
@@ -227,9 +227,9 @@ Public Class clsHoleFilter
                             txtMinHoleSize.Enabled = True
                             lblUnits2.Enabled = True
                             tbMin.Enabled = True
-                            Dim Temp As Double = CDbl(objRules.Rules(LoopCount).RuleArgument) / ConvFactor
-                            tbMin.Value = Math.Max(tbMin.Minimum, Math.Min(tbMin.Maximum, CInt(Temp * 1000)))
-                            txtMinHoleSize.Text = Temp
+                            Dim HoleSize As Double = CDbl(objRules.Rules(LoopCount).RuleArgument) / ConvFactor
+                            tbMin.Value = Math.Max(tbMin.Minimum, Math.Min(tbMin.Maximum, CInt(HoleSize * 1000)))
+                            txtMinHoleSize.Text = HoleSize
                         Case cwUDTDEF.clsRule.enmRuleType.cwIncludeHolesNoAssociation
                             chkFilterUnowned.Checked = True
                         Case cwUDTDEF.clsRule.enmRuleType.cwReturnOnlyVias
@@ -290,25 +290,25 @@ Public Class clsHoleFilter
     ''' text boxes keep writing to the right entries.
     ''' </summary>
     Private Sub RecalcBigSmallRuleNos()
-        Dim ARule As New clsRule
+        Dim BigRule As New clsRule
         Dim SmallRule As New clsRule
         Dim RuleNo As Integer
-        Dim Temp As Double = 0
-        ARule.RuleType = clsRule.enmRuleType.cwIncludeIfLargerThan
+        Dim HoleSize As Double = 0
+        BigRule.RuleType = clsRule.enmRuleType.cwIncludeIfLargerThan
         If lPlated Then
-            ARule.RuleGeometry = clsBaseComponent.ComponentType.cwVia
+            BigRule.RuleGeometry = clsBaseComponent.ComponentType.cwVia
         Else
-            ARule.RuleGeometry = clsBaseComponent.ComponentType.cwHole
+            BigRule.RuleGeometry = clsBaseComponent.ComponentType.cwHole
         End If
 
         ' Text that does not parse is sent as "0"; an index is only updated when a matching rule
         ' is found, otherwise the old one stays.
-        If Double.TryParse(txtMaxHoleSize.Text, Temp) Then
-            ARule.RuleArgument = CStr(Temp * ConvFactor)
+        If Double.TryParse(txtMaxHoleSize.Text, HoleSize) Then
+            BigRule.RuleArgument = CStr(HoleSize * ConvFactor)
         Else
-            ARule.RuleArgument = "0"
+            BigRule.RuleArgument = "0"
         End If
-        If objRules.GetRuleNo(ARule, RuleNo) Then
+        If objRules.GetRuleNo(BigRule, RuleNo) Then
             BigRuleNo = RuleNo
         End If
 
@@ -319,8 +319,8 @@ Public Class clsHoleFilter
             SmallRule.RuleGeometry = clsBaseComponent.ComponentType.cwHole
         End If
 
-        If Double.TryParse(txtMinHoleSize.Text, Temp) Then
-            SmallRule.RuleArgument = CStr(Temp * ConvFactor)
+        If Double.TryParse(txtMinHoleSize.Text, HoleSize) Then
+            SmallRule.RuleArgument = CStr(HoleSize * ConvFactor)
         Else
             SmallRule.RuleArgument = "0"
         End If
@@ -331,7 +331,7 @@ Public Class clsHoleFilter
     Private Sub chkIncludeSmall_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles chkIncludeSmall.CheckedChanged
         Dim aRule As New clsRule
         Dim RuleNo As Integer
-        Dim Temp As Double = 0
+        Dim HoleSize As Double = 0
 
         If AllowRecalc Then
             If chkIncludeSmall.Checked Then
@@ -362,8 +362,8 @@ Public Class clsHoleFilter
 
             ' The text is read with the current culture, so either decimal mark typed into the
             ' box is read the way the system locale reads it. Text that does not parse gives "0".
-            If Double.TryParse(txtMinHoleSize.Text, Temp) Then
-                aRule.RuleArgument = CStr(Temp * ConvFactor)
+            If Double.TryParse(txtMinHoleSize.Text, HoleSize) Then
+                aRule.RuleArgument = CStr(HoleSize * ConvFactor)
             Else
                 aRule.RuleArgument = "0"
             End If
@@ -390,7 +390,7 @@ Public Class clsHoleFilter
     Private Sub chkIncludeLarge_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles chkIncludeLarge.CheckedChanged
         Dim aRule As New clsRule
         Dim RuleNo As Integer
-        Dim Temp As Double = 0
+        Dim HoleSize As Double = 0
 
         If AllowRecalc Then
             If chkIncludeLarge.Checked Then
@@ -417,8 +417,8 @@ Public Class clsHoleFilter
                 aRule.RuleGeometry = clsBaseComponent.ComponentType.cwHole
             End If
 
-            If Double.TryParse(txtMaxHoleSize.Text, Temp) Then
-                aRule.RuleArgument = CStr(Temp * ConvFactor)
+            If Double.TryParse(txtMaxHoleSize.Text, HoleSize) Then
+                aRule.RuleArgument = CStr(HoleSize * ConvFactor)
             Else
                 aRule.RuleArgument = "0"
             End If
@@ -621,7 +621,7 @@ Public Class clsHoleFilter
     ''' <summary>
     ''' Handles the minimum size box.
     ''' </summary>
-    Private Sub txtHoleCptSize_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtMinHoleSize.KeyPress
+    Private Sub txtMinHoleSize_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtMinHoleSize.KeyPress
         'Only permits numbers
         If Asc(e.KeyChar) < 44 Or Asc(e.KeyChar) > 57 Then
             If Asc(e.KeyChar) <> 8 Then 'Backspace?
