@@ -52,7 +52,6 @@ Public Class ctlViaFilterCtl
     ''' shows the current rules. Any exception returns False.
     ''' </summary>
     Public Function LoadData(ByRef objECADIn As clsUDTDEF, ByRef objRulesIn As clsRules) As Boolean
-        Dim retAnswer As Boolean
         Dim FoundVia As Boolean = False ' this is to flag whether there are vias in the .mid file or not
         Dim UnitLabel As String
         Try
@@ -102,11 +101,10 @@ Public Class ctlViaFilterCtl
             ' This runs after SetSliderValues so that saved rules override the default slider
             ' positions.
             DisplayRules()
-            retAnswer = True
+            Return True
         Catch
-            retAnswer = False
+            Return False
         End Try
-        Return retAnswer
     End Function
     Private Sub SetSliderValues()
         Dim MaxValue As Double
@@ -150,7 +148,7 @@ Public Class ctlViaFilterCtl
         For i = 0 To objRules.nRules - 1
             If objRules.Rules(i).Enabled = True AndAlso objRules.Rules(i).RuleGeometry = clsBaseComponent.ComponentType.Via Then
                 Select Case objRules.Rules(i).RuleType
-                    Case Is = clsRule.enmRuleType.ViaLess
+                    Case clsRule.enmRuleType.ViaLess
                         SmallRuleNo = i
                         Me.chkIncludeSmall.Checked = True
                         Me.txtMinViaSize.Enabled = True
@@ -162,7 +160,7 @@ Public Class ctlViaFilterCtl
                         ' slider's range puts the slider at its nearer end.
                         Me.tbMin.Value = Math.Max(tbMin.Minimum, Math.Min(tbMin.Maximum, RuleValue * 1000))
                         Me.txtMinViaSize.Text = RuleValue
-                    Case Is = clsRule.enmRuleType.ViaGreater
+                    Case clsRule.enmRuleType.ViaGreater
                         BigRuleNo = i
                         Me.chkIncludeLarge.Checked = True
                         Me.txtMaxViaSize.Enabled = True
@@ -183,62 +181,60 @@ Public Class ctlViaFilterCtl
     ''' nothing but still returns True. Any exception returns False.
     ''' </summary>
     Public Function Recalculate() As Boolean
-        Dim Result As Boolean
-        Dim nYes As Integer
-        Dim MyNout As Integer
+        Dim TotalVias As Integer
+        Dim FilteredVias As Integer
 
         Try
             If AllowRecalc = True Then
                 objECAD.Boards(0).ApplyViaRules(objRules)
 
-                nYes = objECAD.Boards(0).nVias
-                MyNout = objECAD.Boards(0).nFilteredVias()
+                TotalVias = objECAD.Boards(0).nVias
+                FilteredVias = objECAD.Boards(0).nFilteredVias()
                 ' Message type 2 is sent when there are no vias or when the filtered count equals
                 ' the total. Type 1 is sent when the two counts differ.
-                If nYes = 0 Then
+                If TotalVias = 0 Then
                     RaiseEvent SendMessage(clsLanguage.langStr(1558), 2)
-                ElseIf nYes = MyNout Then
-                    RaiseEvent SendMessage(clsLanguage.langStr(1559, nYes.ToString), 2)
+                ElseIf TotalVias = FilteredVias Then
+                    RaiseEvent SendMessage(clsLanguage.langStr(1559, TotalVias.ToString), 2)
                 Else
-                    RaiseEvent SendMessage(clsLanguage.langStr(1560, nYes.ToString, MyNout.ToString), 1)
+                    RaiseEvent SendMessage(clsLanguage.langStr(1560, TotalVias.ToString, FilteredVias.ToString), 1)
                 End If
                 RaiseEvent Recalculated()
             End If
-            Result = True
+            Return True
         Catch
-            Result = False
+            Return False
         End Try
-        Return Result
     End Function
     ''' <summary>
     ''' Points BigRuleNo and SmallRuleNo at the rules matching the current text. If no rule matches,
     ''' the old number is kept.
     ''' </summary>
     Private Sub RecalcBigSmallRuleNos()
-        Dim tmp As New clsRule
-        Dim tmp1 As New clsRule
+        Dim BigRule As New clsRule
+        Dim SmallRule As New clsRule
         Dim RuleIndex As Integer
 
-        'create tmp rule to search for big rule within rule array
-        tmp.RuleType = clsRule.enmRuleType.ViaGreater
-        tmp.RuleGeometry = clsBaseComponent.ComponentType.Via
+        'create a rule to search for big rule within rule array
+        BigRule.RuleType = clsRule.enmRuleType.ViaGreater
+        BigRule.RuleGeometry = clsBaseComponent.ComponentType.Via
         ' Multiplying the text by ConvFactor relies on implicit string-to-Double conversion. Text
         ' that does not convert throws here.
-        tmp.RuleArgument = (Me.txtMaxViaSize.Text * ConvFactor)
-        If objRules.GetRuleNo(tmp, RuleIndex) Then
+        BigRule.RuleArgument = (Me.txtMaxViaSize.Text * ConvFactor)
+        If objRules.GetRuleNo(BigRule, RuleIndex) Then
             BigRuleNo = RuleIndex
         End If
 
-        'create tmp rule to search for small rule within rule array
-        tmp1.RuleType = clsRule.enmRuleType.ViaLess
-        tmp1.RuleGeometry = clsBaseComponent.ComponentType.Via
-        tmp1.RuleArgument = (Me.txtMinViaSize.Text * ConvFactor)
-        If objRules.GetRuleNo(tmp1, RuleIndex) Then
+        'create a rule to search for small rule within rule array
+        SmallRule.RuleType = clsRule.enmRuleType.ViaLess
+        SmallRule.RuleGeometry = clsBaseComponent.ComponentType.Via
+        SmallRule.RuleArgument = (Me.txtMinViaSize.Text * ConvFactor)
+        If objRules.GetRuleNo(SmallRule, RuleIndex) Then
             SmallRuleNo = RuleIndex
         End If
     End Sub
     Private Sub chkIncludeLarge_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkIncludeLarge.CheckedChanged
-        Dim tmp As New clsRule
+        Dim BigRule As New clsRule
         Dim RuleIndex As Integer
 
         If AllowRecalc = True Then
@@ -253,14 +249,14 @@ Public Class ctlViaFilterCtl
             End If
 
             If Me.txtMaxViaSize.Text = "" Then Me.txtMaxViaSize.Text = MaxViaSize / ConvFactor
-            'create tmp rule to search for bigger rule
-            tmp.RuleType = clsRule.enmRuleType.ViaGreater
-            tmp.RuleGeometry = clsBaseComponent.ComponentType.Via
+            'create a rule to search for bigger rule
+            BigRule.RuleType = clsRule.enmRuleType.ViaGreater
+            BigRule.RuleGeometry = clsBaseComponent.ComponentType.Via
             ' Text that does not convert gives "0", as in the TextChanged handlers.
-            tmp.RuleArgument = If(IsNumeric(Me.txtMaxViaSize.Text), Me.txtMaxViaSize.Text * ConvFactor, "0")
-            If objRules.GetRuleNo(tmp, RuleIndex) Then
+            BigRule.RuleArgument = If(IsNumeric(Me.txtMaxViaSize.Text), Me.txtMaxViaSize.Text * ConvFactor, "0")
+            If objRules.GetRuleNo(BigRule, RuleIndex) Then
                 If Me.chkIncludeLarge.Checked = True Then
-                    objRules.Rules(RuleIndex).RuleArgument = tmp.RuleArgument
+                    objRules.Rules(RuleIndex).RuleArgument = BigRule.RuleArgument
                 Else
                     objRules.DeleteRule(RuleIndex + 1)
                     ' Deleting a rule shifts later rules down one place, so SmallRuleNo is moved
@@ -269,7 +265,7 @@ Public Class ctlViaFilterCtl
                 End If
             ElseIf Me.chkIncludeLarge.Checked = True Then
                 ' A new rule goes at the end of the list, so its number is nRules - 1.
-                objRules.AddExistingRule(tmp)
+                objRules.AddExistingRule(BigRule)
                 RuleIndex = objRules.nRules - 1
             End If
             BigRuleNo = RuleIndex
@@ -277,7 +273,7 @@ Public Class ctlViaFilterCtl
         End If
     End Sub
     Private Sub chkIncludeSmall_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkIncludeSmall.CheckedChanged
-        Dim tmp As New clsRule
+        Dim SmallRule As New clsRule
         Dim RuleIndex As Integer
         If AllowRecalc = True Then
             If Me.chkIncludeSmall.Checked = True Then
@@ -291,13 +287,13 @@ Public Class ctlViaFilterCtl
             End If
 
             If Me.txtMinViaSize.Text = "" Then Me.txtMinViaSize.Text = MinViaSize / ConvFactor
-            'create tmp rule to search for small rule
-            tmp.RuleType = clsRule.enmRuleType.ViaLess
-            tmp.RuleGeometry = clsBaseComponent.ComponentType.Via
-            tmp.RuleArgument = If(IsNumeric(Me.txtMinViaSize.Text), Me.txtMinViaSize.Text * ConvFactor, "0")
-            If objRules.GetRuleNo(tmp, RuleIndex) Then
+            'create a rule to search for small rule
+            SmallRule.RuleType = clsRule.enmRuleType.ViaLess
+            SmallRule.RuleGeometry = clsBaseComponent.ComponentType.Via
+            SmallRule.RuleArgument = If(IsNumeric(Me.txtMinViaSize.Text), Me.txtMinViaSize.Text * ConvFactor, "0")
+            If objRules.GetRuleNo(SmallRule, RuleIndex) Then
                 If Me.chkIncludeSmall.Checked = True Then
-                    objRules.Rules(RuleIndex).RuleArgument = tmp.RuleArgument
+                    objRules.Rules(RuleIndex).RuleArgument = SmallRule.RuleArgument
                 Else
                     objRules.DeleteRule(RuleIndex + 1)
                     ' Same shift as for the large rule: BigRuleNo follows its rule down after the
@@ -305,7 +301,7 @@ Public Class ctlViaFilterCtl
                     If BigRuleNo > RuleIndex Then BigRuleNo = BigRuleNo - 1
                 End If
             ElseIf Me.chkIncludeSmall.Checked = True Then
-                objRules.AddExistingRule(tmp)
+                objRules.AddExistingRule(SmallRule)
                 RuleIndex = objRules.nRules - 1
             End If
             SmallRuleNo = RuleIndex
