@@ -274,15 +274,15 @@ Public Class ctlPadFilter
             RuleToAdd.RuleGeometry = ComponentType.PadEntity
             RuleToAdd.RuleType = enmRuleType.NetArgument
 
-            For NonClassIndex As Integer = 0 To CheckedListLayers.Items.Count - 1
+            For Row As Integer = 0 To CheckedListLayers.Items.Count - 1
                 ' A check made by keyboard, or on the selected item, changes no selection: ItemCheck
                 ' then comes before the check changes, so that item counts as it will be.
-                Dim State As CheckState = CheckedListLayers.GetItemCheckState(NonClassIndex)
-                If TypeOf e Is ItemCheckEventArgs AndAlso CType(e, ItemCheckEventArgs).Index = NonClassIndex Then State = CType(e, ItemCheckEventArgs).NewValue
+                Dim State As CheckState = CheckedListLayers.GetItemCheckState(Row)
+                If TypeOf e Is ItemCheckEventArgs AndAlso CType(e, ItemCheckEventArgs).Index = Row Then State = CType(e, ItemCheckEventArgs).NewValue
                 If State = CheckState.Checked Then
                     ' Prepending reverses the order and leaves a trailing comma. For example,
                     ' checked rows mapping to layers 1 and 3 give "3,1,".
-                    NewRuleArgument = AddedLayers(NonClassIndex).ToString & "," & NewRuleArgument
+                    NewRuleArgument = AddedLayers(Row).ToString & "," & NewRuleArgument
                 End If
             Next
 
