@@ -77,7 +77,7 @@ Public Class ctlTextFilter
             'set self in range of those plus or minus 100 percent
             'this collection contains everything that is in the picture and not a part of a component
             nNotes = objECAD.Boards(0).nNotes
-            Dim MaxTemp As Double, MinTemp As Double
+            Dim MaxValue As Double, MinValue As Double
             Select Case cwOPTDEF.clsOptions.Instance.DisplayUnits
                 Case cwOPTDEF.clsOptions.enmDisplayUnits.iMil
                     strUnits = cwLanguage.clsLanguage.langStr(1015)
@@ -105,18 +105,18 @@ Public Class ctlTextFilter
             ' The slider works in hundredths of a display unit and spans one display unit beyond
             ' the tallest note. For example, a tallest note of 0.254 with ConvFactor 0.0254 gives
             ' 10 in/1000, so the maximum is 10*100+100 = 1100.
-            MaxTemp = CDbl(Math.Round((MaxHeight / ConvFactor) * 100 + 100, 3))
+            MaxValue = Math.Round((MaxHeight / ConvFactor) * 100 + 100, 3)
             ' The same idea applied below the shortest note. For example, 0.127 gives 5 in/1000,
             ' so the minimum is 500-100 = 400. With no notes both heights stay 0, which gives 100
             ' and -100 before the clamp.
-            MinTemp = CDbl(Math.Round((MinHeight / ConvFactor) * 100 - 100, 3))
+            MinValue = Math.Round((MinHeight / ConvFactor) * 100 - 100, 3)
             'must limit maximum or crash may occur if slider is not visible
-            If (MaxTemp < 0) Then MaxTemp = 0
-            If (MinTemp < 0) Then MinTemp = 0
-            tbMax.Maximum = CInt(MaxTemp)
-            tbMax.Minimum = CInt(MinTemp)
-            tbMin.Maximum = CInt(MaxTemp)
-            tbMin.Minimum = CInt(MinTemp)
+            If (MaxValue < 0) Then MaxValue = 0
+            If (MinValue < 0) Then MinValue = 0
+            tbMax.Maximum = CInt(MaxValue)
+            tbMax.Minimum = CInt(MinValue)
+            tbMin.Maximum = CInt(MaxValue)
+            tbMin.Minimum = CInt(MinValue)
             ' Only a slider still at 0 is moved to its range end, so a reload keeps an earlier
             ' position. Setting Value fires ValueChanged, which rewrites the text box; no rule
             ' changes because AllowRecalc is False.
