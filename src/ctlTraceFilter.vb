@@ -61,18 +61,18 @@ Public Class ctlTraceFilter
             nTraces = objECAD.Boards(0).nTraces
             Dim MaxTraceSizeCalc As Double 'used solely for purpose of flooring and ceiling
             Dim MinTraceSizeCalc As Double
-            Dim objUnitString As String
+            Dim UnitString As String
             Select Case Instance.DisplayUnits
                 Case cwOPTDEF.clsOptions.enmDisplayUnits.iMil
-                    objUnitString = LangStr(1015)
+                    UnitString = LangStr(1015)
                     ConvFactor = UnitsThou
                 Case Else '.iMM, .iInch
-                    objUnitString = LangStr(1014)
+                    UnitString = LangStr(1014)
                     ConvFactor = UnitsMM
             End Select
 
-            lblUnits2.Text = objUnitString
-            lblUnits1.Text = objUnitString
+            lblUnits2.Text = UnitString
+            lblUnits1.Text = UnitString
 
             ' The first trace seeds both extremes. With no traces both stay 0 and the slider range
             ' becomes 0 to 1.
@@ -371,11 +371,11 @@ Public Class ctlTraceFilter
 
     Private Sub tbMax_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tbMax.ValueChanged
         ' Converts slider hundredths back to display units, for example 1001 becomes 10.01.
-        txtMaxTraceSize.Text = CDbl(tbMax.Value / 100.0#)
+        txtMaxTraceSize.Text = tbMax.Value / 100.0#
     End Sub
 
     Private Sub tbMin_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tbMin.ValueChanged
-        txtMinTraceSize.Text = CDbl(tbMin.Value / 100.0#)
+        txtMinTraceSize.Text = tbMin.Value / 100.0#
     End Sub
 
     Private Sub CheckedListLayers_SelectedIndexChanged(ByVal sender As Object, ByVal e As EventArgs) Handles CheckedListLayers.SelectedIndexChanged, CheckedListLayers.ItemCheck
